@@ -11,7 +11,7 @@ Public Class main
 
 
 	Private Shared Result As MsgBoxResult
-	Private Shared MessageBox, Color, fileType As Object
+	Private Shared MessageBox, fileType As Object
 
 	Public Shared res As Integer
 
