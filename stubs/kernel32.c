@@ -26,14 +26,17 @@ static char *trim(char *s)
 unsigned int GetPrivateProfileString(const char *app, const char *key, const char *def,
                                      char *ret, unsigned int size, const char *file)
 {
-    char line[4096], value[4096], *out;
+    char line[4096], value[4096], path[4096], *out, *slash;
     int in_section = 0, found = 0;
     size_t len;
     FILE *f;
 
     if (size == 0) return 0;
     snprintf(value, sizeof value, "%s", def ? def : "");
-    f = fopen(file, "r");
+    /* Windows takes either slash; this file system only the forward one. */
+    snprintf(path, sizeof path, "%s", file);
+    for (slash = path; (slash = strchr(slash, '\\')) != NULL; ) *slash = '/';
+    f = fopen(path, "r");
     while (f && !found && fgets(line, sizeof line, f)) {
         char *s = trim(line), *eq;
         if (*s == '[') {
