@@ -104,7 +104,7 @@ Public Class main
 		Dim procInfo As New ProcessStartInfo
 		If File.Exists(applicationExePath) Then
 			procInfo.Arguments = ""
-			procInfo.FileName = """" & applicationExePath & """"
+			procInfo.FileName = applicationExePath
 			diag.write(applicationExePath, "INFO", False)
 			Dim foo As Process = Process.Start(procInfo)
 			diag.write("Sub runOther(ByVal applicationExePath As String): " & foo.ToString, "INFO", False)
