@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The library's one example: reaches the calls of poseidon.dll that the installer does not. Run it
 ''' from a tools folder as: example.exe VERSION PROGRAM KEEP_SETTINGS
-''' (for instance: example.exe 1.0.32.5 restoreDefault.exe True).
+''' (for instance: example.exe 1.0.32.5 poseidon.exe True, as the README runs it).
 ''' </summary>
 Module Program
 
