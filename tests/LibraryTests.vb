@@ -36,6 +36,8 @@ Public Class LibraryTests
         Assert.False(poseidon.main.isUpToDate())
         File.WriteAllText(Path.Combine(folder, "version"), " 1.0.32.6 ")
         Assert.True(poseidon.main.isUpToDate())
+        File.WriteAllText(Path.Combine(folder, "data/curr_version"), "1.0.32.6" & vbLf)
+        Assert.True(poseidon.main.isUpToDate())
     End Sub
 
     <Fact>

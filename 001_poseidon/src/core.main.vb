@@ -455,12 +455,12 @@ Public Class main
 			Dim release_ver_path As String = env.vars.poseidonPath & "\data\curr_version"
 			' Both versions are trimmed so trailing newlines in the version files do not count
 			' as a difference.
-			Dim release_ver As String = Trim(My.Computer.FileSystem.ReadAllText(release_ver_path))
+			Dim release_ver As String = My.Computer.FileSystem.ReadAllText(release_ver_path).Trim()
 
-			Dim local_ver As String = Trim(getCurrentVersion())
+			Dim local_ver As String = getCurrentVersion().Trim()
 			' A version file in the install folder overrides the registry version.
 			If My.Computer.FileSystem.FileExists(env.vars.poseidonPath & "\version") Then
-				local_ver = Trim(My.Computer.FileSystem.ReadAllText(env.vars.poseidonPath & "\version"))
+				local_ver = My.Computer.FileSystem.ReadAllText(env.vars.poseidonPath & "\version").Trim()
 			End If
 
 			' Only equality matters below: any textual difference, older or newer, makes the

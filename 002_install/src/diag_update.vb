@@ -9,8 +9,8 @@ Public Class diag_update
         Dim release_ver_path As String = poseidon.env.vars.poseidonPath & "\data\curr_version"
         Dim local_ver_path As String = poseidon.env.vars.poseidonPath & "\version"
 
-        Me.LabelRelease.Text = "Released version: " & If(My.Computer.FileSystem.FileExists(release_ver_path), Trim(My.Computer.FileSystem.ReadAllText(release_ver_path)), "Undefined")
-        Me.LabelInstalled.Text = "Installed version: " & If(My.Computer.FileSystem.FileExists(local_ver_path), Trim(My.Computer.FileSystem.ReadAllText(local_ver_path)), poseidon.main.getCurrentVersion())
+        Me.LabelRelease.Text = "Released version: " & If(My.Computer.FileSystem.FileExists(release_ver_path), My.Computer.FileSystem.ReadAllText(release_ver_path).Trim(), "Undefined")
+        Me.LabelInstalled.Text = "Installed version: " & If(My.Computer.FileSystem.FileExists(local_ver_path), My.Computer.FileSystem.ReadAllText(local_ver_path).Trim(), poseidon.main.getCurrentVersion().Trim())
 
     End Sub
 
