@@ -19,7 +19,11 @@ Public Class RegisterTests
         Using answerer As New DialogAnswerer(answer), window As New install.main
             window.Show()
             Dim register = DirectCast(Find(window, "btn_validate"), Button)
-            DirectCast(Find(window, "skip_assoc"), CheckBox).Checked = False
+            Dim skip = DirectCast(Find(window, "skip_assoc"), CheckBox)
+            For Each tick In {False, True, False}
+                skip.Checked = tick
+                Assert.Equal(Not tick, Find(window, "GroupBox1").Enabled)
+            Next
             DirectCast(Find(window, "btn_assoc_all"), Button).PerformClick()
             register.PerformClick()
 
@@ -39,7 +43,7 @@ Public Class RegisterTests
             Assert.Equal("Refresh", register.Text)
 
             ' The refresh ticked "Skip file assoc": unticked types then stay associated.
-            Assert.True(DirectCast(Find(window, "skip_assoc"), CheckBox).Checked)
+            Assert.True(skip.Checked)
             DirectCast(Find(window, "btn_assoc_all"), Button).PerformClick()
             startEditor = DialogResult.Yes
             register.PerformClick()

@@ -78,4 +78,35 @@ Public Class WindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub QuestionMarkOpensAboutWithProductAndVersionAndOKClosesIt()
+        ToolsFolder.Make()
+        Dim shown As IEnumerable(Of String) = Nothing
+        Dim closedBy = DialogResult.None
+        Dim answer = Function(caption As String)
+                         Dim about = Application.OpenForms.OfType(Of install.AboutBox1)().Single()
+                         shown = about.Controls.Cast(Of Control).Select(Function(c) c.Text).ToList()
+                         about.AcceptButton.PerformClick()
+                         closedBy = about.DialogResult
+                         Return DialogResult.Cancel
+                     End Function
+        Using answerer As New DialogAnswerer(answer), window As New install.main
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(window, "Label13"), {EventArgs.Empty})
+            Assert.Equal({"About install"}, answerer.Captions)
+        End Using
+        Assert.Contains("Poseidon Tools", shown)
+        Assert.Contains("Version 1.0.32.5", shown)
+        Assert.Equal(DialogResult.Cancel, closedBy)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheWindow()
+        ToolsFolder.Make()
+        Using answerer As New DialogAnswerer(), window As New install.main
+            window.Show()
+            DirectCast(Find(window, "btn_cancel"), Button).PerformClick()
+            Assert.True(window.IsDisposed)
+        End Using
+    End Sub
+
 End Class
