@@ -31,7 +31,7 @@ Public Class RegisterTests
             Assert.Equal({"Update", "Terminate?", "INSTALLATION DONE OR UPDATED"}, answerer.Captions)
             Assert.Contains("Standard Edition 1.0.32.5", File.ReadAllText(Path.Combine(folder, "Data/Packages/Poseidon/Statusbar.py")))
             Assert.All(types, Sub(type) Assert.True(poseidon.main.checkFileAssoc(type)))
-            Assert.Equal(folder & "\poseidon.exe ""%l"" ", Registry.GetValue("HKEY_CLASSES_ROOT\.sqf\shell\open\command", "", ""))
+            Assert.Equal("""" & folder & "\poseidon.exe"" ""%l"" ", Registry.GetValue("HKEY_CLASSES_ROOT\.sqf\shell\open\command", "", ""))
             Assert.Equal(folder & "\Extra\Icons\script.ico", Registry.GetValue("HKEY_CLASSES_ROOT\.sqf\DefaultIcon", "", ""))
             Assert.Equal({"1.0.32.5", "poseidon.exe", folder}, {"version", "gui", "path"}.Select(Function(name) Registry.GetValue(poseidon.env.vars.regNodeFull, name, "")))
             Assert.Equal({"keep.txt"}, Directory.GetFiles(Path.Combine(folder, "Extra")).Select(AddressOf Path.GetFileName))
@@ -75,7 +75,7 @@ Public Class RegisterTests
             Next
 
             Assert.Equal("BIStudio Script", Registry.GetValue("HKEY_CLASSES_ROOT\.tst1", "", ""))
-            Assert.Equal(folder & "\poseidon.exe ""%l"" ", Registry.GetValue("HKEY_CLASSES_ROOT\.tst1\shell\open\command", "", ""))
+            Assert.Equal("""" & folder & "\poseidon.exe"" ""%l"" ", Registry.GetValue("HKEY_CLASSES_ROOT\.tst1\shell\open\command", "", ""))
             Assert.Null(Registry.ClassesRoot.OpenSubKey(".tst2"))
             Assert.True(poseidon.main.checkFileAssoc(".tst3"))
             Registry.ClassesRoot.DeleteSubKeyTree(".tst1")

@@ -19,6 +19,11 @@ Public Class WindowTests
             Assert.True(poseidon.main.mandatory())
             Assert.Empty(answerer.Captions)
         End Using
+
+        ' The tools folder checked is the program's own (here poseidon.dll's: the test host has no entry program), whatever the working directory.
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        GetType(poseidon.env.vars).TypeInitializer.Invoke(Nothing, Nothing)
+        Assert.Equal(Path.GetDirectoryName(GetType(poseidon.main).Assembly.Location), poseidon.env.vars.poseidonPath)
     End Sub
 
     <Fact>
@@ -53,6 +58,7 @@ Public Class WindowTests
         poseidon.env.vars.app233800Path = folder
         Assert.Equal("P:\work", poseidon.main.readSettingsIniKey("p_drive", "P_DRIVEPATH"))
         Assert.Equal("P:\work", poseidon.main.getPDrivePath())
+        Assert.Equal(1, poseidon.main.readSettingsIniKey("P_Drive", "P_DriveUser", "integer"))
         Assert.Equal("C:\tools", poseidon.main.readSettingsIniKey("thirdparty", "poseidonPath"))
         Assert.Equal("", poseidon.main.readSettingsIniKey("thirdparty", "missing"))
         Assert.Equal("", poseidon.main.readSettingsIniKey("missing", "poseidonPath"))

@@ -16,8 +16,9 @@ Public Class diag
             Console.BufferHeight = Console.BufferHeight * 2
             Console.BufferWidth = Console.BufferWidth * 2
 
-            Console.WindowHeight = Console.WindowHeight * 2
-            Console.WindowWidth = Console.WindowWidth * 2
+            ' The window is doubled only as far as the display allows; a larger size would throw.
+            Console.WindowHeight = Math.Min(Console.WindowHeight * 2, Console.LargestWindowHeight)
+            Console.WindowWidth = Math.Min(Console.WindowWidth * 2, Console.LargestWindowWidth)
 
             ' Ctrl+C is handled as an interrupt signal, not read as a key.
             Console.TreatControlCAsInput = False

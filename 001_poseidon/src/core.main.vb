@@ -65,10 +65,10 @@ Public Class main
 	' to check if poseidon is still running
 	Public Shared Function killPoseidon() As Boolean
 		Dim procList As String() = New String() {"poseidon", "poseidon.exe", "poseidonTools", "poseidonTools.exe"}
-		Dim flag As Boolean = False
+		Dim flag As Boolean = True
 		' GetProcessesByName takes the name without ".exe", so this matches only processes
 		' named exactly "poseidon". Each match is offered for termination separately, and a
-		' "No" leaves that process running.
+		' "No" leaves that process running and makes the result False.
 		Dim processes() As Process = Process.GetProcessesByName("poseidon")
 		For Each proc As Process In processes
 			Console.Write(proc.ProcessName)
@@ -118,7 +118,7 @@ Public Class main
 	Public Shared Function getPath() As String
 		Dim igPath As String = String.Empty
 		' Reading with a Nothing default first tells an absent key or value apart from a
-		' stored empty string. Only when neither exists does the current directory stand in.
+		' stored empty string. Only when neither exists does the program's folder stand in.
 		If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Bohemia Interactive\Poseidon Tools",
 										 "path",
 										 Nothing) IsNot Nothing Then
@@ -127,8 +127,8 @@ Public Class main
 											  "path",
 											  "")
 		Else
-			' returning current directory if path do not exist in registry
-			igPath = Directory.GetCurrentDirectory()
+			' returning the program's folder if path do not exist in registry
+			igPath = env.vars.poseidonPath
 		End If
 		diag.write("Function getPath() As String = " & igPath, "INFO", False)
 		Return igPath
@@ -216,15 +216,15 @@ Public Class main
 		diag.write("Sub makeFileAssoc(fileType As Object)", "INFO", False)
 		If fileType.Checked = True Then
 			My.Computer.Registry.ClassesRoot.CreateSubKey(fileType.text.ToString).SetValue("", "BIStudio Script", RegistryValueKind.String)
-			' "%l" is passed on by the shell as the long path of the opened file, quoted so
-			' paths with spaces reach the program as one argument.
-			My.Computer.Registry.ClassesRoot.CreateSubKey(fileType.text.ToString & "\shell\open\command").SetValue("", env.vars.poseidonExePath & " ""%l"" ", RegistryValueKind.String)
+			' "%l" is passed on by the shell as the long path of the opened file. It and the
+			' program's path are quoted so paths with spaces stay whole.
+			My.Computer.Registry.ClassesRoot.CreateSubKey(fileType.text.ToString & "\shell\open\command").SetValue("", """" & env.vars.poseidonExePath & """ ""%l"" ", RegistryValueKind.String)
 
 			' Only .sqf gets its own icon. Other associated extensions keep whatever icon they
 			' already had.
 			If fileType.text.ToString = ".sqf" Then
 				My.Computer.Registry.ClassesRoot.CreateSubKey(fileType.text.ToString & "\DefaultIcon").SetValue("", env.vars.poseidonIcoPath & "\script.ico", RegistryValueKind.String)
-				If My.Computer.FileSystem.FileExists("%userprofile%\AppData\Local\IconCache.db") Then My.Computer.FileSystem.DeleteFile("%userprofile%\AppData\Local\IconCache.db")
+				If My.Computer.FileSystem.FileExists(ExpandEnvironmentVariables("%userprofile%\AppData\Local\IconCache.db")) Then My.Computer.FileSystem.DeleteFile(ExpandEnvironmentVariables("%userprofile%\AppData\Local\IconCache.db"))
 			End If
 		ElseIf fileType.ForeColor = Color.DarkGreen Then
 			' Removes the whole extension key, including shell\open\command. False keeps an
@@ -424,9 +424,9 @@ Public Class main
 					' 500-character buffer come back truncated. res keeps the count of
 					' characters copied, excluding the terminator.
 					res = GetPrivateProfileString(appName, keyName, "", sb, sb.Capacity, env.vars.app233800Path & "\settings.ini")
-					If sb.ToString() Is GetType(String) Then
+					If IsNumeric(sb.ToString()) Then
 						If returnType = "integer" Then
-							Return sb
+							Return CInt(sb.ToString())
 						Else
 							Return sb.ToString()
 						End If
@@ -522,9 +522,11 @@ Public Class main
 		Dim retval As Boolean = False
 		Try
 			' True only when the key can be opened for reading. Values are not checked.
-			If Not My.Computer.Registry.CurrentUser.OpenSubKey(key) Is Nothing Then
-				retval = True
-			End If
+			Using subKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(key)
+				If Not subKey Is Nothing Then
+					retval = True
+				End If
+			End Using
 		Finally
 			My.Computer.Registry.CurrentUser.Close()
 		End Try

@@ -9,10 +9,10 @@ Public Class vars
     Public Const masterFileType = "BIStudio Script"
 
     ''' <summary>
-    ''' Read once from the working directory; the paths below derive from it in declaration order,
-    ''' so it must stay first.
+    ''' Read once from the running program's own folder, whatever the working directory; the paths
+    ''' below derive from it in declaration order, so it must stay first.
     ''' </summary>
-    Public Shared poseidonPath As String = System.IO.Directory.GetCurrentDirectory
+    Public Shared poseidonPath As String = My.Application.Info.DirectoryPath
     Public Shared poseidonExePath As String = poseidonPath + "\poseidon.exe"
     Public Shared poseidonIcoPath As String = poseidonPath + "\Extra\Icons"
 
