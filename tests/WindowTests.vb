@@ -48,6 +48,31 @@ Public Class WindowTests
             Assert.Equal(Color.DarkRed, Find(window, "Label7").ForeColor)
             Assert.Equal("A new version has been released", Find(window, "Label12").Text)
             Assert.Equal({"Update"}, answerer.Captions)
+
+            ' A server slower than a tenth of a second is still read; one out of reach shows as no network.
+            Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            server.Start()
+            Dim proxy = Net.WebRequest.DefaultWebProxy
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & DirectCast(server.LocalEndpoint, Net.IPEndPoint).Port)
+            Try
+                Tasks.Task.Run(Sub()
+                                   Using client = server.AcceptTcpClient(), stream = client.GetStream()
+                                       stream.Read(New Byte(4095) {}, 0, 4096)
+                                       Thread.Sleep(300)
+                                       Dim reply = System.Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf & "1.0.31")
+                                       stream.Write(reply, 0, reply.Length)
+                                   End Using
+                               End Sub)
+                window.init()
+                Assert.Equal("Your version is up to date", Find(window, "Label12").Text)
+                server.Stop()
+                window.init()
+                Assert.Equal(":/", Find(window, "Label11").Text)
+                Assert.Equal("1.0.31", Find(window, "Label7").Text)
+            Finally
+                Net.WebRequest.DefaultWebProxy = proxy
+                server.Stop()
+            End Try
         End Using
     End Sub
 

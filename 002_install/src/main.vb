@@ -54,24 +54,29 @@ Public Class main
         ' version
         If My.Computer.Network.IsAvailable Then
             Me.Label11.Text = ":)"
-            ' Overwrites the previous curr_version file, waits 100 ms before timing out, and shows
+            ' Overwrites the previous curr_version file, waits 5 s before timing out, and shows
             ' a progress dialog. Cancelling that dialog throws out of init, so the labels below
-            ' are left unset.
-            My.Computer.Network.DownloadFile("http://updates.example/app/poseidon_tools/version",
-                                             env.vars.poseidonPath & "\data\curr_version",
-                                             "", "", True, 100, True, FileIO.UICancelOption.ThrowException)
-            diag.write("DownloadFile('http://updates.example/app/poseidon_tools/version', '\data\curr_version')",
-                       "SYSTEM", False)
-            ' This runs after the download finishes, so the check follows the fetch in the same
-            ' call.
-            If poseidon.main.isUpToDate() = False Then
-                diag.write("UPDATE NEEDED", "SYSTEM", False)
-                Me.Label12.Text = "A new version has been released"
-                diag_update.ShowDialog()
-            Else
-                Me.Label12.Text = "Your version is up to date"
-                Me.btn_update.Text = "Check"
-            End If
+            ' are left unset. A server that fails or times out is shown as no network, and the
+            ' version check is skipped.
+            Try
+                My.Computer.Network.DownloadFile("http://updates.example/app/poseidon_tools/version",
+                                                 env.vars.poseidonPath & "\data\curr_version",
+                                                 "", "", True, 5000, True, FileIO.UICancelOption.ThrowException)
+                diag.write("DownloadFile('http://updates.example/app/poseidon_tools/version', '\data\curr_version')",
+                           "SYSTEM", False)
+                ' This runs after the download finishes, so the check follows the fetch in the same
+                ' call.
+                If poseidon.main.isUpToDate() = False Then
+                    diag.write("UPDATE NEEDED", "SYSTEM", False)
+                    Me.Label12.Text = "A new version has been released"
+                    diag_update.ShowDialog()
+                Else
+                    Me.Label12.Text = "Your version is up to date"
+                    Me.btn_update.Text = "Check"
+                End If
+            Catch ex As Net.WebException
+                Me.Label11.Text = ":/"
+            End Try
         Else
             Me.Label11.Text = ":/"
         End If
@@ -272,17 +277,20 @@ Public Class main
         If Not skip_assoc.Checked Then
 
             ' delete old key if exist
-            If My.Computer.Registry.ClassesRoot.OpenSubKey("Arma File", True) IsNot Nothing Then
+            Dim oldKey = My.Computer.Registry.ClassesRoot.OpenSubKey("Arma File", True)
+            If oldKey IsNot Nothing Then
                 ' The key is only removed when it exists. OpenSubKey returns Nothing for a missing
                 ' key, and DeleteSubKeyTree throws on one.
+                oldKey.Close()
                 My.Computer.Registry.ClassesRoot.DeleteSubKeyTree("Arma File")
             End If
 
             ' register new one
             Dim key = My.Computer.Registry.ClassesRoot.CreateSubKey("BIStudio Script\shell\open\command")
-            ' The command goes in the key's default value. The quotes around %l keep a path with
-            ' spaces as one argument to poseidonExePath.
-            key.SetValue("", poseidonExePath & " ""%l"" ", Microsoft.Win32.RegistryValueKind.String)
+            ' The command goes in the key's default value. The quotes around poseidonExePath and %l
+            ' keep paths with spaces whole.
+            key.SetValue("", """" & poseidonExePath & """ ""%l"" ", Microsoft.Win32.RegistryValueKind.String)
+            key.Close()
 
             ' This list must stay the same as the ones in init and the select-all handlers, or
             ' types will be shown but not registered.
