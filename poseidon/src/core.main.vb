@@ -91,8 +91,8 @@ Public Class main
 		Dim answer As MsgBoxResult = MsgBox("Do you want to start Poseidon now?", MsgBoxStyle.YesNo, "INSTALLATION DONE OR UPDATED")
 
 		If answer = MsgBoxResult.Yes Then
-			Dim foo As Process = Process.Start(env.vars.poseidonExePath)
-			diag.write("Function runPoseidon() = " & foo.ToString, "INFO", False)
+			Dim proc As Process = Process.Start(env.vars.poseidonExePath)
+			diag.write("Function runPoseidon() = " & proc.ToString, "INFO", False)
 			Return True
 		Else
 			Return False
@@ -106,8 +106,8 @@ Public Class main
 			procInfo.Arguments = ""
 			procInfo.FileName = applicationExePath
 			diag.write(applicationExePath, "INFO", False)
-			Dim foo As Process = Process.Start(procInfo)
-			diag.write("Sub runOther(ByVal applicationExePath As String): " & foo.ToString, "INFO", False)
+			Dim proc As Process = Process.Start(procInfo)
+			diag.write("Sub runOther(ByVal applicationExePath As String): " & proc.ToString, "INFO", False)
 		Else
 			MsgBox("Cannot proceed: " & applicationExePath & " executable is missing", MsgBoxStyle.Critical, "Critical error")
 			diag.write("Sub runOther(ByVal applicationExePath As String): Cannot proceed: " & applicationExePath & " executable is missing", "INFO", False)
@@ -394,14 +394,10 @@ Public Class main
 		' when settings.ini is missing, reads P_DrivePath from the ini instead. That read also
 		' yields "" when the file is absent.
 		If check_reg = "0" Then
-			Dim exists As Boolean = False
 			Try
 				If My.Computer.Registry.CurrentUser.OpenSubKey("Software\bohemia interactive\P Drive") IsNot Nothing Then
-					exists = True
-					If exists = True Then
-						Dim path_reg As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\bohemia interactive\P Drive", "Path", "UNDEFINED")
-						reg_string = path_reg.ToString
-					End If
+					Dim path_reg As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\bohemia interactive\P Drive", "Path", "UNDEFINED")
+					reg_string = path_reg.ToString
 				End If
 			Finally
 				My.Computer.Registry.CurrentUser.Close()
