@@ -224,7 +224,8 @@ Public Class main
 			' already had.
 			If fileType.text.ToString = ".sqf" Then
 				My.Computer.Registry.ClassesRoot.CreateSubKey(fileType.text.ToString & "\DefaultIcon").SetValue("", env.vars.poseidonIcoPath & "\script.ico", RegistryValueKind.String)
-				If My.Computer.FileSystem.FileExists(ExpandEnvironmentVariables("%userprofile%\AppData\Local\IconCache.db")) Then My.Computer.FileSystem.DeleteFile(ExpandEnvironmentVariables("%userprofile%\AppData\Local\IconCache.db"))
+				Dim iconCache As String = ExpandEnvironmentVariables("%userprofile%\AppData\Local\IconCache.db")
+				If My.Computer.FileSystem.FileExists(iconCache) Then My.Computer.FileSystem.DeleteFile(iconCache)
 			End If
 		ElseIf fileType.ForeColor = Color.DarkGreen Then
 			' Removes the whole extension key, including shell\open\command. False keeps an
